@@ -431,7 +431,7 @@ Partial Class Main_form
         Me.Button4.Text = "Записать"
         Me.Button4.UseVisualStyleBackColor = True
         Me.MenuStrip1.Location = New Point(0, 0)
-        Me.MenuStrip1.Size = New Size(560, 24)
+        Me.MenuStrip1.Size = New Size(800, 24)
         Me.MenuStrip1.Items.AddRange(New ToolStripItem() {Me.ToolStripMenuItem1, Me.ToolStripMenuItem2})
         Me.ToolStripMenuItem1.Text = "Файл"
         Me.ToolStripMenuItem1.DropDownItems.AddRange(New ToolStripItem() {Me.ToolStripMenuItem5})
@@ -441,39 +441,49 @@ Partial Class Main_form
         Me.ToolStripMenuItem3.Text = "Руководство"
         Me.ToolStripMenuItem4.Text = "О программе"
         Me.ToolStrip1.Location = New Point(0, 24)
-        Me.ToolStrip1.Size = New Size(560, 25)
+        Me.ToolStrip1.Size = New Size(800, 25)
         Me.ToolStrip1.Items.AddRange(New ToolStripItem() {Me.ToolStripComboBox1, Me.ToolStripButton10, Me.ToolStripButton1, Me.ToolStripButton2, Me.ToolStripButton5, Me.ToolStripButton8, Me.ToolStripButton9, Me.ToolStripButton7, Me.ToolStripButton6, Me.ToolStripButton3, Me.ToolStripButton4})
         Me.ToolStripComboBox1.Size = New Size(90, 25)
+        Me.ToolStripButton10.DisplayStyle = ToolStripItemDisplayStyle.Text
         Me.ToolStripButton10.Image = My.Resources.search
         Me.ToolStripButton10.Text = "Поиск"
+        Me.ToolStripButton1.DisplayStyle = ToolStripItemDisplayStyle.Text
         Me.ToolStripButton1.Image = My.Resources.FillDown
         Me.ToolStripButton1.Text = "Загрузчик"
+        Me.ToolStripButton2.DisplayStyle = ToolStripItemDisplayStyle.Text
         Me.ToolStripButton2.Image = My.Resources.Dial
         Me.ToolStripButton2.Text = "Набор"
+        Me.ToolStripButton5.DisplayStyle = ToolStripItemDisplayStyle.Text
         Me.ToolStripButton5.Image = My.Resources.Dial2
         Me.ToolStripButton5.Text = "Отбой"
         Me.ToolStripButton5.Enabled = False
+        Me.ToolStripButton8.DisplayStyle = ToolStripItemDisplayStyle.Text
         Me.ToolStripButton8.Image = My.Resources.Save
         Me.ToolStripButton8.Text = "Сохранить"
+        Me.ToolStripButton9.DisplayStyle = ToolStripItemDisplayStyle.Text
         Me.ToolStripButton9.Image = My.Resources.OpenFolder
         Me.ToolStripButton9.Text = "Загрузить"
+        Me.ToolStripButton7.DisplayStyle = ToolStripItemDisplayStyle.Text
         Me.ToolStripButton7.Image = My.Resources.Clock
         Me.ToolStripButton7.Text = "Термометр"
+        Me.ToolStripButton6.DisplayStyle = ToolStripItemDisplayStyle.Text
         Me.ToolStripButton6.Image = My.Resources.Calculator
         Me.ToolStripButton6.Text = "Калькулятор"
+        Me.ToolStripButton3.DisplayStyle = ToolStripItemDisplayStyle.Text
         Me.ToolStripButton3.Image = My.Resources.Setup1
         Me.ToolStripButton3.Text = "Настройки"
+        Me.ToolStripButton4.DisplayStyle = ToolStripItemDisplayStyle.Text
         Me.ToolStripButton4.Image = My.Resources.Help2
         Me.ToolStripButton4.Text = "Справка"
         Me.StatusStrip1.Location = New Point(0, 398)
-        Me.StatusStrip1.Size = New Size(560, 22)
+        Me.StatusStrip1.Size = New Size(800, 22)
         Me.StatusStrip1.Items.AddRange(New ToolStripItem() {Me.ToolStripStatusLabel1, Me.ToolStripStatusLabel2})
         Me.ToolStripStatusLabel1.Spring = True
         Me.ToolStripStatusLabel1.Text = "Порт закрыт"
         Me.ToolStripStatusLabel1.TextAlign = ContentAlignment.MiddleLeft
         Me.ToolStripStatusLabel2.Text = ""
         Me.TabControl1.Location = New Point(8, 56)
-        Me.TabControl1.Size = New Size(544, 300)
+        Me.TabControl1.Size = New Size(784, 300)
         Me.TabControl1.Controls.Add(Me.TabPage1)
         Me.TabControl1.Controls.Add(Me.TabPage2)
         Me.TabControl1.Controls.Add(Me.TabPage3)
@@ -486,7 +496,7 @@ Partial Class Main_form
         Me.TabPage3.Controls.AddRange(New Control() {Me.Label19, Me.TextBox2, Me.Label20, Me.TextBox3, Me.Label22, Me.TextBox4, Me.CheckBox26, Me.Label3, Me.NumericUpDown10, Me.Label27, Me.NumericUpDown11, Me.Label23, Me.NumericUpDown6, Me.Label24, Me.NumericUpDown7, Me.Label25, Me.NumericUpDown8, Me.Label26, Me.NumericUpDown9, Me.Label28, Me.ComboBox2, Me.CheckBox6, Me.Button4})
         Me.TabPage3.Text = "Настройки"
         Me.TabPage3.UseVisualStyleBackColor = True
-        Me.Button1.Location = New Point(472, 364)
+        Me.Button1.Location = New Point(712, 364)
         Me.Button1.Size = New Size(80, 25)
         Me.Button1.Text = "Выход"
         Me.Button1.UseVisualStyleBackColor = True
@@ -504,7 +514,7 @@ Partial Class Main_form
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(560, 420)
+        Me.ClientSize = New System.Drawing.Size(800, 420)
         Me.Controls.Add(Me.TabControl1)
         Me.Controls.Add(Me.Button1)
         Me.Controls.Add(Me.Button2)

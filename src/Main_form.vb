@@ -354,28 +354,28 @@ retry:
         ' to 39, so each picker pairs fields eight characters apart.
         str_1 = "&H" & Mid(comm_str, 25, 2)
         str_2 = "&H" & Mid(comm_str, 33, 2)
-        DateTimePicker1.Text = Str(Val(str_1)) & ":" & Str(Val(str_2))
+        DateTimePicker1.Text = Format(Val(str_1), "00") & ":" & Format(Val(str_2), "00")
 
         str_1 = "&H" & Mid(comm_str, 27, 2)
         str_2 = "&H" & Mid(comm_str, 35, 2)
-        DateTimePicker2.Text = Str(Val(str_1)) & ":" & Str(Val(str_2))
+        DateTimePicker2.Text = Format(Val(str_1), "00") & ":" & Format(Val(str_2), "00")
 
         str_1 = "&H" & Mid(comm_str, 29, 2)
         str_2 = "&H" & Mid(comm_str, 37, 2)
-        DateTimePicker3.Text = Str(Val(str_1)) & ":" & Str(Val(str_2))
+        DateTimePicker3.Text = Format(Val(str_1), "00") & ":" & Format(Val(str_2), "00")
 
         str_1 = "&H" & Mid(comm_str, 31, 2)
         str_2 = "&H" & Mid(comm_str, 39, 2)
-        DateTimePicker4.Text = Str(Val(str_1)) & ":" & Str(Val(str_2))
+        DateTimePicker4.Text = Format(Val(str_1), "00") & ":" & Format(Val(str_2), "00")
 
         ' Same layout for the last two entries: hours at 41 and 43, minutes at 45 and 47.
         str_1 = "&H" & Mid(comm_str, 41, 2)
         str_2 = "&H" & Mid(comm_str, 45, 2)
-        DateTimePicker5.Text = Str(Val(str_1)) & ":" & Str(Val(str_2))
+        DateTimePicker5.Text = Format(Val(str_1), "00") & ":" & Format(Val(str_2), "00")
 
         str_1 = "&H" & Mid(comm_str, 43, 2)
         str_2 = "&H" & Mid(comm_str, 47, 2)
-        DateTimePicker6.Text = Str(Val(str_1)) & ":" & Str(Val(str_2))
+        DateTimePicker6.Text = Format(Val(str_1), "00") & ":" & Format(Val(str_2), "00")
 
         str_1 = "&H" & Mid(comm_str, 51, 2) & Mid(comm_str, 49, 2)
         NumericUpDown5.Value = Val(str_1) / 60

@@ -13,7 +13,11 @@ Public Class Device
         Me.Port = port
         Dim dir As String = AppDomain.CurrentDomain.BaseDirectory
         IO.File.Copy(IO.Path.Combine(dir, "memory.hex"), MemoryFile, True)
-        If command Is Nothing Then command = "mono " & IO.Path.Combine(dir, "ControllerStub.exe") & " " & MemoryFile & " " & number
+        Dim ready As String = ""
+        If command Is Nothing Then
+            command = ("mono " & IO.Path.Combine(dir, "ControllerStub.exe") & " " & MemoryFile & " " & number).TrimEnd()
+            ready = "ready"
+        End If
         Dim start As New ProcessStartInfo("socat", "pty,raw,echo=0,link=" & port & " ""EXEC:" & command & """")
         start.UseShellExecute = False
         start.RedirectStandardError = True
@@ -24,10 +28,9 @@ Public Class Device
                                                  End SyncLock
                                              End Sub
         socat.BeginErrorReadLine()
-        Do Until IO.File.Exists(port)
+        Do Until IO.File.Exists(port) AndAlso Requests.Contains(ready)
             Threading.Thread.Sleep(50)
         Loop
-        Threading.Thread.Sleep(1000)
     End Sub
 
     ''' <summary>What the stand-in has logged: one "request: ..." line per request.</summary>
@@ -44,7 +47,9 @@ Public Class Device
         Return String.Concat(IO.File.ReadAllLines(MemoryFile)).Substring(address * 2, count * 2)
     End Function
 
+    ''' <summary>Closes the program's windows, then stops the stand-in.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
+        Forms.Main_form = Nothing
         Process.Start("kill", socat.Id.ToString()).WaitForExit()
         socat.WaitForExit()
     End Sub

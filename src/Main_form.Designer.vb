@@ -383,6 +383,10 @@ Partial Class Main_form
         Me.NumericUpDown11.Location = New Point(120, 152)
         Me.NumericUpDown11.Size = New Size(80, 20)
         Me.NumericUpDown11.Maximum = 6553.5D
+        Me.Label3.Enabled = False
+        Me.Label27.Enabled = False
+        Me.NumericUpDown10.Enabled = False
+        Me.NumericUpDown11.Enabled = False
         Me.Label23.AutoSize = True
         Me.Label23.Location = New Point(230, 15)
         Me.Label23.Text = "Температура"

@@ -55,24 +55,32 @@ Public Class Device
     End Sub
 End Class
 
-''' <summary>Answers every message box with answer and keeps what each one said.</summary>
+''' <summary>Answers every message box with answer and keeps what each one said; a file dialog picks path.</summary>
 Public Class Boxes
     Implements IDisposable
     Public ReadOnly Said As New List(Of String)
     Private ReadOnly answer As DialogResult
+    Private ReadOnly dialog As FileDialog, path As String
     Private WithEvents timer As New Timer With {.Interval = 300}
 
-    Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK)
+    Public Sub New(Optional ByVal answer As DialogResult = DialogResult.OK, Optional ByVal dialog As FileDialog = Nothing, Optional ByVal path As String = Nothing)
         Me.answer = answer
+        Me.dialog = dialog
+        Me.path = path
         timer.Start()
     End Sub
 
     Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
         For Each box As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not box.GetType().Name.Contains("MessageBox") Then Continue For
-            Said.Add(String.Join(" ", From f In box.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                                      Where f.FieldType Is GetType(String) Select CStr(f.GetValue(box))))
-            box.DialogResult = answer
+            If box.GetType().Name = "DialogForm" Then
+                dialog.FileName = path
+                GetType(FileDialog).GetMethod("OnFileOk", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dialog, {New ComponentModel.CancelEventArgs})
+                box.DialogResult = DialogResult.OK
+            ElseIf box.GetType().Name.Contains("MessageBox") Then
+                Said.Add(String.Join(" ", From f In box.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                                          Where f.FieldType Is GetType(String) Select CStr(f.GetValue(box))))
+                box.DialogResult = answer
+            End If
         Next
     End Sub
 
@@ -111,6 +119,11 @@ Friend Module Program
             Application.DoEvents()
             Threading.Thread.Sleep(10)
         Loop
+    End Sub
+
+    ''' <summary>A user's click on a check box: it toggles and raises Click.</summary>
+    Public Sub Click(ByVal box As CheckBox)
+        GetType(CheckBox).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
     End Sub
 
     ''' <summary>Chooses port in the tool strip, as a user does, and returns the main window.</summary>

@@ -48,6 +48,7 @@ Public Class WriteTests
             Click(form.CheckBox5)
             Assert.Contains("request: W0300A2080701", device.Requests)
             Assert.True(form.PictureBox12.Visible)
+            Pump(300)
             form.Timer_refresh_Tick(Nothing, EventArgs.Empty)
             Assert.Equal(" 100%", form.Label21.Text)
         End Using
@@ -60,6 +61,7 @@ Public Class WriteTests
             Click(form.CheckBox2)
             Assert.Contains("request: L3221", device.Requests)
             form.CheckBox2.Checked = False
+            Pump(300)
             form.Timer_refresh_Tick(Nothing, EventArgs.Empty)
             Assert.True(form.CheckBox2.Checked)
             Assert.True(form.PictureBox6.Visible)

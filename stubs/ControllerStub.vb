@@ -73,9 +73,6 @@ Module ControllerStub
             memory(i) = HexAt(text, i * 2)
         Next
         Dim number As String = If(args.Length > 1, args(1), Nothing)
-        ' One request before the port is used, so that loading the runtime's parts doesn't delay the
-        ' first answer past the program's 500 ms read timeout.
-        Answer("R01000073Q")
         Console.Error.WriteLine("ready, memory from " & memory_file)
         Do
             Dim request As String = Console.In.ReadLine()

@@ -4,6 +4,8 @@
 ' Usage: ControllerStub <memory file> [phone number]
 ' The memory file is hex text, two digits a byte from address 0; it is loaded at start and written
 ' back on E. With a phone number, it first answers as a Hayes modem until ATD<number> connects.
+' A pseudo-terminal carries no DTR, so a line starting with AT during a call (the controller's
+' protocol never sends one) means the program has hung up: it is a modem command again.
 Module ControllerStub
     Dim memory(&H11F) As Byte
     Dim memory_file As String
@@ -72,7 +74,7 @@ Module ControllerStub
         For i As Integer = 0 To Math.Min(memory.Length, text.Length \ 2) - 1
             memory(i) = HexAt(text, i * 2)
         Next
-        Dim number As String = If(args.Length > 1, args(1), Nothing)
+        Dim number As String = If(args.Length > 1, args(1), Nothing), connected As Boolean = number Is Nothing
         Console.Error.WriteLine("ready, memory from " & memory_file)
         Do
             Dim request As String = Console.In.ReadLine()
@@ -81,13 +83,14 @@ Module ControllerStub
             If request = "" Then Continue Do
             Console.Error.WriteLine("request: " & request)
             Dim reply As String
-            If number IsNot Nothing Then
+            If number IsNot Nothing AndAlso request.StartsWith("AT") Then connected = False
+            If Not connected Then
                 ' Modem command mode: only AT lines are answered until a call is up.
                 If Not request.StartsWith("AT") Then Continue Do
                 reply = "OK"
                 If request.StartsWith("ATD") Then
                     reply = IIf(request.Substring(3).TrimStart("T"c, "P"c) = number, "CONNECT 19200", "NO CARRIER")
-                    If reply.StartsWith("CONNECT") Then number = Nothing
+                    connected = reply.StartsWith("CONNECT")
                 End If
             Else
                 Try

@@ -401,6 +401,8 @@ Repeat:
             End If
         End If
 L2:
+        ' Clears the error being handled, so that an error on a retry comes back to L2 as well.
+        On Error GoTo -1
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Dim result As DialogResult = MessageBox.Show("Ошибка при отправке данных. Повторить?", "Save Settings", MessageBoxButtons.YesNo)
         If DialogResult.Yes = result Then GoTo Repeat

@@ -151,9 +151,11 @@ ok1:
         MessageBox.Show("Контроллер найден на " & port & ". Будет выполнено подключение.", "Поиск", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         ' The port is closed before the combo text changes, because the TextChanged handler
-        ' reopens it and repeats the handshake.
+        ' reopens it and repeats the handshake. The text is cleared first, so that the port
+        ' already shown changes the text too.
         SerialPort1.Close()
 
+        ToolStripComboBox1.Text = ""
         ToolStripComboBox1.Text = port
 
     End Sub
@@ -269,8 +271,10 @@ error2:
         Dim chr2 As Integer
         Dim min As Integer
         Dim sek As Integer
+        Dim tries As Integer
 
 retime:
+        tries = tries + 1
 
         chr2 = DateTime.Now.Hour
         min = DateTime.Now.Minute
@@ -295,10 +299,10 @@ retime:
         str_1 = SerialPort1.ReadLine()
 
         If Mid(str_1, 1, 2) <> "OK" Then
-            ' The clock is read again on each retry, so the command carries the current time. Only
-            ' a reply starting "OK" ends the loop. If ReadLine fails, str_1 still holds the
-            ' command and the loop repeats.
-            GoTo retime
+            ' The clock is read again on each retry, so the command carries the current time. A
+            ' reply starting "OK" ends the loop, and so does the third try. If ReadLine fails,
+            ' str_1 still holds the command and counts as a failed try.
+            If tries < 3 Then GoTo retime
         End If
 
 
@@ -312,6 +316,7 @@ retime:
 
     Sub Refresh_prog()
         Dim i As Byte
+        Dim tries As Byte
 
         If SerialPort1.IsOpen = False Then Exit Sub
         If Button2.Enabled = False Then Exit Sub
@@ -320,6 +325,7 @@ retry:
         ' Resume Next also covers a Value outside a control's Minimum or Maximum. That control
         ' keeps its old value and parsing goes on.
         On Error Resume Next
+        tries = tries + 1
 
         Cursor = Cursors.WaitCursor
 
@@ -331,10 +337,18 @@ retry:
         SerialPort1.WriteLine(str_2)
         Wait(100)
 
+        ' Cleared so that a failed ReadLine, skipped by Resume Next, cannot leave an earlier reply
+        ' here to be parsed.
+        comm_str = ""
         comm_str = SerialPort1.ReadLine()
 
-        ' A reply that fails the checksum repeats the whole request.
-        If Csum_control(comm_str) = False Then GoTo retry
+        ' A reply that fails the checksum, or makes Csum_control fail, repeats the whole request,
+        ' three times in all. After that the controls keep their values.
+        If Csum_control(comm_str) = False Then
+            If tries < 3 Then GoTo retry
+            Cursor = Cursors.Default
+            Exit Sub
+        End If
 
         ' Data fields are hex text starting at character 9. 16-bit values come low byte first, so
         ' the two pairs are swapped. Example: "E803" becomes "&H03E8" = 1000, shown as 10.00.

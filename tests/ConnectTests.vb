@@ -31,6 +31,20 @@ Public Class ConnectTests
             Assert.Equal("/dev/ttyUSB7", form.SerialPort1.PortName)
             Assert.True(form.SerialPort1.IsOpen)
             Assert.True(form.Button2.Enabled)
+            ' Found again on the port already chosen, it connects again.
+            form.ToolStripButton10.PerformClick()
+            Assert.True(form.SerialPort1.IsOpen)
+            Assert.True(form.Button2.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_controller_that_falls_silent_after_the_probe_lets_connect_and_set_clock_return()
+        Using device As New Device("/dev/ttyUSB6", command:="sed -u -n 1s/.*/ERR/p")
+            Dim form As Main_form = Connect(device.Port)
+            Assert.True(form.Timer_refresh.Enabled)
+            form.Button2.PerformClick()
+            Assert.Equal(Cursors.Default, form.Cursor)
         End Using
     End Sub
 

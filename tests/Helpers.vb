@@ -55,10 +55,11 @@ Public Class Device
     End Sub
 End Class
 
-''' <summary>Answers every message box with answer and keeps what each one said; a file dialog picks path.</summary>
+''' <summary>Answers each message box with the next of Answers, then with answer, and keeps what each one said; a file dialog picks path.</summary>
 Public Class Boxes
     Implements IDisposable
     Public ReadOnly Said As New List(Of String)
+    Public ReadOnly Answers As New Queue(Of DialogResult)
     Private ReadOnly answer As DialogResult
     Private ReadOnly dialog As FileDialog, path As String
     Private WithEvents timer As New Timer With {.Interval = 300}
@@ -79,7 +80,7 @@ Public Class Boxes
             ElseIf box.GetType().Name.Contains("MessageBox") Then
                 Said.Add(String.Join(" ", From f In box.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                                           Where f.FieldType Is GetType(String) Select CStr(f.GetValue(box))))
-                box.DialogResult = answer
+                box.DialogResult = If(Answers.Count > 0, Answers.Dequeue(), answer)
             End If
         Next
     End Sub

@@ -98,6 +98,20 @@ Public Class WriteTests
     End Sub
 
     <Fact>
+    Public Sub An_upload_that_fails_again_on_retry_asks_again()
+        Dim file As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(file, """00""" & vbCrLf)
+        Using device As New Device("/dev/ttyUSB6", command:="sed -u -n 1s/.*/ERR/p"), boxes As New Boxes(DialogResult.No)
+            Dim form As Main_form = Connect(device.Port)
+            boxes.Answers.Enqueue(DialogResult.Yes)
+            form.OpenFileDialog1.FileName = file
+            GetType(FileDialog).GetMethod("OnFileOk", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.OpenFileDialog1, {New ComponentModel.CancelEventArgs})
+            Assert.Equal(2, boxes.Said.Count)
+            Assert.All(boxes.Said, Sub(said) Assert.Contains("Ошибка при отправке данных. Повторить?", said))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub EEPROM_buttons_say_when_the_port_is_closed()
         Using boxes As New Boxes
             Dim form As Main_form = Start()

@@ -38,7 +38,7 @@ Partial Public Class Main_form
     Friend WithEvents ToolStripButton7 As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripButton10 As System.Windows.Forms.ToolStripButton
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Main_form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error GoTo error1
 
         Directory_name = Application.StartupPath
@@ -268,7 +268,7 @@ error2:
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        Dim chr2 As Integer
+        Dim hour As Integer
         Dim min As Integer
         Dim sek As Integer
         Dim tries As Integer
@@ -276,7 +276,7 @@ error2:
 retime:
         tries = tries + 1
 
-        chr2 = DateTime.Now.Hour
+        hour = DateTime.Now.Hour
         min = DateTime.Now.Minute
         sek = DateTime.Now.Second
         On Error Resume Next
@@ -290,7 +290,7 @@ retime:
         SerialPort1.DiscardInBuffer()
         SerialPort1.DiscardOutBuffer()
 
-        str_1 = "T" & Format_2(chr2) & Format_2(min) & Format_2(sek)
+        str_1 = "T" & Format_2(hour) & Format_2(min) & Format_2(sek)
         str_2 = str_1 & C_summ(str_1) & "Q"
         SerialPort1.WriteLine(str_2)
 

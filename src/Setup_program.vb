@@ -4,7 +4,7 @@
 Public Class Setup_program
 
     Private Sub Setup_program_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' A missing or short aqua.cfg leaves the remaining controls at their defaults, as in Form1_Load.
+        ' A missing or short aqua.cfg leaves the remaining controls at their defaults, as in Main_form_Load.
         On Error Resume Next
         ComboBox1.Items.Clear()
         ComboBox1.Items.AddRange(ports)
@@ -33,7 +33,7 @@ Public Class Setup_program
         a_set(8) = IIf(CheckBox5.Checked, "0", "1")
         file_name = Directory_name & "\aqua.cfg"
         System.IO.File.WriteAllLines(file_name, a_set)
-        ' The same settings Form1_Load takes from the file at start.
+        ' The same settings Main_form_Load takes from the file at start.
         Main_form.Timer_refresh.Interval = Val(a_set(5)) * 1000
         Main_form.Log_timer.Interval = Val(a_set(7)) * 60000
         Main_form.Log_timer.Enabled = (a_set(6) = "1")

@@ -6,7 +6,7 @@ Public str_2 As String                                            'Строка 
 Public comm_str As String                                         'Строка команда
 Public Port_name As String                                        'Выбранный порт
 Public a_set() As String                                          'Строка для передачи
-Public file_name As String                                        'Имя файла fsq
+Public file_name As String                                        'Имя файла cfg
 Public delitel As Integer                                         'Делитель поверхностей
 Public timer_r As Byte                                            'Таймер-счетчик
 Public eeprom_save As Byte                                        'Значение сохранения в ЕЕПРОМ
@@ -84,7 +84,7 @@ End Function
 ''' </summary>
 Function Csum_control(ByVal input_str As String) As Boolean         ' Проверка CRC
     Dim check, check_2, check_3 As Integer
-    Dim c_1, c_2 As Byte
+    Dim c_1 As Byte
     ' The message must be at least 3 characters long, or Mid gets a start position below 1.
     check_3 = Len(input_str) - 2
     check = Val("&H" & Mid(input_str, check_3, 2))

@@ -17,7 +17,7 @@ Partial Public Class Main_form
         SerialPort1.DiscardInBuffer()
         SerialPort1.DiscardOutBuffer()
         str_1 = "R0E0090"
-        str_2 = str_1 & C_summ(str_1) & ("Q")
+        str_2 = str_1 & C_summ(str_1) & "Q"
         SerialPort1.WriteLine(str_2)
         Wait(100)
         Dim comm_str As String = SerialPort1.ReadLine()
@@ -99,7 +99,7 @@ Repeat:
         str_1 = str_1 + Format_2(Val(Mid$(DateTimePicker6.Text, 4, 2)))
         ' For example, 5 is sent as 300.
         str_1 = str_1 + Format_4(NumericUpDown5.Value * 60)
-        str_1 = str_1 + C_summ(str_1) + ("Q")
+        str_1 = str_1 + C_summ(str_1) + "Q"
         SerialPort1.WriteLine(str_1)
         Wait(100)
         comm_str = SerialPort1.ReadLine()
@@ -157,7 +157,7 @@ Repeat:
         str_1 = str_1 + Format_4(NumericUpDown10.Value * delitel)
         str_1 = str_1 + Format_4(NumericUpDown11.Value * delitel)
         If CheckBox6.Checked = True Then str_1 = str_1 + "01" Else str_1 = str_1 + "00"
-        str_1 = str_1 + C_summ(str_1) + ("Q")
+        str_1 = str_1 + C_summ(str_1) + "Q"
         SerialPort1.WriteLine(str_1)
         Wait(100)
         comm_str = SerialPort1.ReadLine()
@@ -189,14 +189,14 @@ Repeat:
         If CheckBox5.Checked = False Then
             ' Switching off sends zeros in place of the time and flag fields.
             str_1 = str_1 + "000000"
-            str_2 = str_1 & C_summ(str_1) & ("Q")
+            str_2 = str_1 & C_summ(str_1) & "Q"
             SerialPort1.WriteLine(str_2)
         End If
         If CheckBox5.Checked = True Then
             ' Switching on sends the same NumericUpDown5 × 60 value used in Button3, followed by
             ' the flag 01.
             str_1 = str_1 + Format_4(NumericUpDown5.Value * 60) + "01"
-            str_2 = str_1 & C_summ(str_1) & ("Q")
+            str_2 = str_1 & C_summ(str_1) & "Q"
             SerialPort1.WriteLine(str_2)
         End If
         lamp()
@@ -271,7 +271,7 @@ Repeat:
         If CheckBox4.Checked = False And CheckBox10.Checked = False Then str_1 = str_1 + "1"
         If CheckBox4.Checked = True And CheckBox10.Checked = True Then str_1 = str_1 + "2"
         If CheckBox4.Checked = True And CheckBox10.Checked = False Then str_1 = str_1 + "3"
-        str_2 = str_1 & C_summ(str_1) & ("Q")
+        str_2 = str_1 & C_summ(str_1) & "Q"
         SerialPort1.WriteLine(str_2)
         lamp()
         Me.Cursor = System.Windows.Forms.Cursors.Default
@@ -323,7 +323,7 @@ Repeat:
             ' the reply stays in comm_str for SaveFileDialog1_FileOk, so nothing may overwrite it
             ' in between.
             str_1 = "R2B0064"
-            str_2 = str_1 & C_summ(str_1) & ("Q")
+            str_2 = str_1 & C_summ(str_1) & "Q"
             SerialPort1.WriteLine(str_2)
             Wait(100)
             comm_str = SerialPort1.ReadLine()
@@ -360,7 +360,7 @@ L2:
     End Sub
     Private Sub ToolStripButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton9.Click
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
-        OpenFileDialog1.FileName = ("Файл EEPROM")
+        OpenFileDialog1.FileName = "Файл EEPROM"
         OpenFileDialog1.Filter = "eeprom files (*.txt)|*.txt| All files (*.*)|*.*"
         OpenFileDialog1.FilterIndex = 1
         If SerialPort1.IsOpen Then
@@ -383,7 +383,7 @@ Repeat:
         line_read_array(0) = Mid$(line_read_array(0), 2, Len(line_read_array(0)) - 2)
         line_read = line_read_array(0)
         str_1 = "W2B0064" + line_read
-        str_2 = str_1 & C_summ(str_1) & ("Q")
+        str_2 = str_1 & C_summ(str_1) & "Q"
         SerialPort1.WriteLine(str_2)
         Wait(100)
         comm_str = SerialPort1.ReadLine()

@@ -28,14 +28,14 @@ Public Class Term_info
         TextBox1.Text = ""
         For i As Byte = 1 To 8
             ' Mid is 1-based, so byte 1 comes from chars 1-2 and byte 8 from chars 15-16.
-            TextBox1.Text = TextBox1.Text & (Mid(comm_str, i * 2 - 1, 2)) & " "
+            TextBox1.Text = TextBox1.Text & Mid(comm_str, i * 2 - 1, 2) & " "
         Next
         ' --- Получаем тип байты
         TextBox2.Text = ""
         For i As Byte = 10 To 11
             ' Byte 10 comes from chars 19-20 and byte 11 from chars 21-22. Byte 9 (chars 17-18) is
             ' skipped.
-            TextBox2.Text = TextBox2.Text & (Mid(comm_str, i * 2 - 1, 2)) & " "
+            TextBox2.Text = TextBox2.Text & Mid(comm_str, i * 2 - 1, 2) & " "
         Next
         ' --- Читаем информацию об ошибках
         str_1 = "R01010C"

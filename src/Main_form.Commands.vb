@@ -376,13 +376,11 @@ Repeat:
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         SerialPort1.DiscardInBuffer()
         SerialPort1.DiscardOutBuffer()
-        Dim line_read As String
         Dim line_read_array() As String = System.IO.File.ReadAllLines(OpenFileDialog1.FileName)
         ' This strips the quotes added when the file was saved. Only the first line of the file is
         ' used.
         line_read_array(0) = Mid$(line_read_array(0), 2, Len(line_read_array(0)) - 2)
-        line_read = line_read_array(0)
-        str_1 = "W2B0064" + line_read
+        str_1 = "W2B0064" + line_read_array(0)
         str_2 = str_1 & C_summ(str_1) & "Q"
         SerialPort1.WriteLine(str_2)
         Wait(100)
@@ -439,7 +437,7 @@ L2:
     Private Sub Log_timer_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Log_timer.Tick
         On Error GoTo L0
         Dim light As String
-        Dim tab As String = Chr(9)
+        Dim tab As String = vbTab
         Dim log_str As String
         If Not SerialPort1.IsOpen Then log_write(DateTime.Now & tab & "No connect") : Exit Sub
         ' An empty temperature box means no reading has been shown yet, so only "Error" is logged.

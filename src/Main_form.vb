@@ -141,7 +141,6 @@ error1:
         Next
 
         Cursor = Cursors.Default
-        Cursor = Cursors.Default
 
         MessageBox.Show("Контроллер не найден. Проверьте подключение и драйвер порта.", "Поиск", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Exit Sub

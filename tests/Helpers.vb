@@ -122,9 +122,10 @@ Friend Module Program
         Loop
     End Sub
 
-    ''' <summary>A user's click on a check box: it toggles and raises Click.</summary>
+    ''' <summary>A user's click on a check box: it toggles and raises Click; the write it sends, which the program doesn't wait on, then has time to reach the device.</summary>
     Public Sub Click(ByVal box As CheckBox)
         GetType(CheckBox).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(box, {EventArgs.Empty})
+        Pump(300)
     End Sub
 
     ''' <summary>Chooses port in the tool strip, as a user does, and returns the main window.</summary>

@@ -203,8 +203,12 @@ error1:
         Setup_program.Show()
     End Sub
 
+    ' The port box's text as TextChanged last saw it.
+    Private port_text As String
+
     Private Sub ToolStripComboBox1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.TextChanged
         On Error GoTo error1
+        port_text = ToolStripComboBox1.Text
 
         ' Refresh is paused so a tick cannot use the port during the handshake. It is re-enabled
         ' only on the success path below.
@@ -264,6 +268,13 @@ error2:
         Button2.Enabled = False
         MsgBox("Микроконтроллер не ответил.")
         Exit Sub
+    End Sub
+
+    Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
+        ' Under Mono, once the text has been cleared (Search, Набор), a port set in the box may raise
+        ' TextChanged only while the text still reads "", or not at all; this event then connects.
+        ' A port that is open, or that TextChanged has just tried, is not tried twice.
+        If SerialPort1.IsOpen = False And ToolStripComboBox1.Text <> port_text Then ToolStripComboBox1_TextChanged(sender, e)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

@@ -272,9 +272,9 @@ error2:
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' Under Mono, once the text has been cleared (Search, Набор), a port set in the box may raise
-        ' TextChanged only while the text still reads "", or not at all; this event then connects.
-        ' A port that is open, or that TextChanged has just tried, is not tried twice.
-        If SerialPort1.IsOpen = False And ToolStripComboBox1.Text <> port_text Then ToolStripComboBox1_TextChanged(sender, e)
+        ' TextChanged only while the text still reads "" or the port before, or not at all; this event then connects.
+        ' A port that TextChanged has just tried is not tried twice.
+        If ToolStripComboBox1.Text <> port_text Then ToolStripComboBox1_TextChanged(sender, e)
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click

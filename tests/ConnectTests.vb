@@ -35,6 +35,7 @@ Public Class ConnectTests
             form.ToolStripButton10.PerformClick()
             Assert.True(form.SerialPort1.IsOpen)
             Assert.True(form.Button2.Enabled)
+            Assert.True(form.Timer_refresh.Enabled)
         End Using
     End Sub
 

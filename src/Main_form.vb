@@ -272,8 +272,8 @@ error2:
 
     Private Sub ToolStripComboBox1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripComboBox1.SelectedIndexChanged
         ' Under Mono, once the text has been cleared (Search, Набор), a port set in the box may raise
-        ' TextChanged only while the text still reads "" or the port before, or not at all; this event then connects.
-        ' A port that TextChanged has just tried is not tried twice.
+        ' TextChanged only while the text still reads "" or the port before, or not at all; this
+        ' event then connects. A port that TextChanged has just tried is not tried twice.
         If ToolStripComboBox1.Text <> port_text Then ToolStripComboBox1_TextChanged(sender, e)
     End Sub
 
